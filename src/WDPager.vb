@@ -154,8 +154,8 @@ Public Class WDPager
                     End If
 
                 End While
-                ' Paging stops once the running page number reaches Word's reported page count.
-                If curPage >= _numPages Then Exit For
+                ' Paging stops once the running page number passes Word's reported page count.
+                If curPage > _numPages Then Exit For
             Next
             Dim pce As New ProcessCompleteEventArgs
             ' This counts the collected pages, which can differ from Word's own page count.

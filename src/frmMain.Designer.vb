@@ -603,6 +603,7 @@ Partial Class frmMain
         'RichTextBoxPagedDocument
         '
         Me.RichTextBoxPagedDocument.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.RichTextBoxPagedDocument.ContextMenuStrip = Me.ContextMenuRTB
         Me.RichTextBoxPagedDocument.Dock = System.Windows.Forms.DockStyle.Fill
         Me.RichTextBoxPagedDocument.Location = New System.Drawing.Point(0, 0)
         Me.RichTextBoxPagedDocument.Margin = New System.Windows.Forms.Padding(5)
@@ -629,6 +630,7 @@ Partial Class frmMain
         'RichTextBoxKeyPhrases
         '
         Me.RichTextBoxKeyPhrases.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.RichTextBoxKeyPhrases.ContextMenuStrip = Me.ContextMenuRTB
         Me.RichTextBoxKeyPhrases.Dock = System.Windows.Forms.DockStyle.Fill
         Me.RichTextBoxKeyPhrases.Location = New System.Drawing.Point(0, 0)
         Me.RichTextBoxKeyPhrases.Margin = New System.Windows.Forms.Padding(5)
@@ -655,6 +657,7 @@ Partial Class frmMain
         'RichTextBoxErrors
         '
         Me.RichTextBoxErrors.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.RichTextBoxErrors.ContextMenuStrip = Me.ContextMenuRTB
         Me.RichTextBoxErrors.Dock = System.Windows.Forms.DockStyle.Fill
         Me.RichTextBoxErrors.Location = New System.Drawing.Point(0, 0)
         Me.RichTextBoxErrors.Margin = New System.Windows.Forms.Padding(5)

@@ -629,6 +629,9 @@ Public Class frmMain
         'enabled or disabled (enabled = items are available to the user, disabled = 
         'items are present but not available for the user to beable to select from.)
 
+        ' The items below act on the box that was right-clicked.
+        rtbHost4ContextMenu = CType(ContextMenuRTB.SourceControl, RichTextBox)
+
         'Enable and disable menu items as needed.
         ToolStripMenuItemFormat.Enabled = rtbHost4ContextMenu.SelectionLength > 0
 

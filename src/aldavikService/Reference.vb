@@ -283,6 +283,22 @@ Namespace aldavikService
 
 
 
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"), _
+     System.ServiceModel.ServiceContractAttribute(ConfigurationName:="aldavikService.IDBIXService")> _
+    Public Interface IDBIXService
+
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IDBIXService/GetExtraction", ReplyAction:="http://tempuri.org/IDBIXService/GetExtractionResponse")> _
+        Function GetExtraction(ByVal request As TDocxG.aldavikService.GetExtractionRequest) As TDocxG.aldavikService.GetExtractionResponse
+
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IDBIXService/GetExtraction", ReplyAction:="http://tempuri.org/IDBIXService/GetExtractionResponse")> _
+        Function GetExtractionAsync(ByVal request As TDocxG.aldavikService.GetExtractionRequest) As System.Threading.Tasks.Task(Of TDocxG.aldavikService.GetExtractionResponse)
+    End Interface
+
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")> _
+    Public Interface IDBIXServiceChannel
+        Inherits TDocxG.aldavikService.IDBIXService, System.ServiceModel.IClientChannel
+    End Interface
+
     ''' <summary>
     ''' IsWrapped puts the body inside a GetExtraction element in the tempuri.org namespace. The
     ''' wrapper name, namespace and member name must all match what the service expects.

@@ -1,0 +1,10 @@
+#!/usr/bin/env bash
+# Builds the program, its stand-ins and the tests, then runs the tests under Mono and Xvfb.
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+# An xdg-open that records each address it is asked to open stands first on PATH.
+OPEN_DIR=$(mktemp -d)
+printf '#!/bin/sh\necho "$1" >> "%s/opened.txt"\n' "$OPEN_DIR" > "$OPEN_DIR/xdg-open"
+chmod +x "$OPEN_DIR/xdg-open"
+export PATH="$OPEN_DIR:$PATH" TDOCXG_OPENED="$OPEN_DIR/opened.txt"
+xvfb-run -a dotnet test tests/TDocxG.Tests --blame-hang-timeout 60s --blame-hang-dump-type none "$@"
