@@ -250,6 +250,7 @@ Public Class frmMain
         Me.Refresh()
 
 
+        Dim myUIContext As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
         Try
 
             Me.myDocumentPager = New WDPager(myDocumentURI)
@@ -283,6 +284,11 @@ Public Class frmMain
             Me.ProgressBar1.Visible = True
             Me.Refresh()
 
+            ' Under Mono a blocking WCF call now and then never returns while the Windows Forms
+            ' synchronization context is current: the HTTP stack posts its continuations to this
+            ' thread, which is waiting for them. The pages are sent with none; it is put back
+            ' afterwards.
+            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
             ProcessPages(paging)
 
             ' The pager is released once its pages have been processed.
@@ -293,6 +299,7 @@ Public Class frmMain
             MessageBox.Show("Error Encountered: " & ex.Message, "Document Index Generator Error", MessageBoxButtons.OK)
 
         End Try
+        Threading.SynchronizationContext.SetSynchronizationContext(myUIContext)
 
         'once all pages have been processed hide the status label
         Me.LabelStatus.Visible = False
