@@ -8,8 +8,8 @@ Public Module ApplicationSupport
     Public myIndices As LinkedList(Of indexEntry)
 
     ''' <summary>
-    ''' Removes ASCII control characters 1 to 31 and spells out angle brackets so the text can be
-    ''' placed inside XML. Passing Nothing throws, because Replace is called on the argument.
+    ''' Removes DEL, characters beyond ASCII and ASCII control characters 1 to 31, and spells out
+    ''' angle brackets so the text can be placed inside XML. Passing Nothing throws.
     ''' </summary>
     Public Function clean4XML(ByVal string2Clean As String) As String
 
@@ -45,7 +45,8 @@ Public Module ApplicationSupport
         Dim IS_RS As String = Char.ConvertFromUtf32(30)
         Dim IS_US As String = Char.ConvertFromUtf32(31)
 
-        string2Clean = string2Clean.Replace("[^\\x20-\\x7e]", "")
+        ' DEL and what lies beyond ASCII go here; control characters 1 to 31 are handled below.
+        string2Clean = Text.RegularExpressions.Regex.Replace(string2Clean, "[^\x00-\x7e]", "")
 
         If string2Clean.Contains(SOH) Then string2Clean = string2Clean.Replace(SOH, "")
         If string2Clean.Contains(STX) Then string2Clean = string2Clean.Replace(STX, "")

@@ -12,7 +12,7 @@ Public Class WDPager
     ''' Elapsed is raised on a thread-pool thread, so LoadDocumentComplete handlers must marshal to
     ''' the UI thread before touching controls.
     ''' </summary>
-    Friend WithEvents _loadDocumentTimer As New System.Timers.Timer(1000)
+    Friend WithEvents _loadDocumentTimer As New System.Timers.Timer(1000) With {.AutoReset = False}
     Private _myWordInstance As Microsoft.Office.Interop.Word.Application
     Private _myWordDocument As Microsoft.Office.Interop.Word.Document
 
@@ -61,7 +61,6 @@ Public Class WDPager
         Try
             If File.Exists(_document2PageLocation.OriginalString) Then
                 _myWordInstance = New Microsoft.Office.Interop.Word.Application
-                _myWordDocument = New Microsoft.Office.Interop.Word.Document
                 ' The third positional argument of Open is ReadOnly, so the file on disk is opened
                 ' read-only.
                 _myWordDocument = _myWordInstance.Documents.Open(_document2PageLocation.OriginalString, , True)
@@ -71,7 +70,7 @@ Public Class WDPager
                 If _myWordDocument Is Nothing Then
                     Return
                 End If
-                ' LoadDocumentComplete is signalled by the timer, about one second after the
+                ' LoadDocumentComplete is signalled once by the timer, about one second after the
                 ' document has been opened.
                 _loadDocumentTimer.Start()
             Else
@@ -116,7 +115,7 @@ Public Class WDPager
                 ' Every section but the last is taken to end one page before the page its range
                 ' reports. For example, a first section reporting page 4 yields pages 1 to 3, and
                 ' the next section starts at page 4.
-                Dim endPage = _myWSection.Range(Microsoft.Office.Interop.Word.WdInformation.wdActiveEndPageNumber) - 1
+                Dim endPage = _myWSection.Range.Information(Microsoft.Office.Interop.Word.WdInformation.wdActiveEndPageNumber) - 1
                 If _myWSection.Index = _numSections Then endPage += 1
                 Dim numPages = endPage - startPage + 1
                 Dim start = startPage

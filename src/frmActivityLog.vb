@@ -32,11 +32,11 @@ Public Class frmActivityLog
 
         DbiListActivityLog.Items.Clear()
 
-        ' The upper bound is midnight after the end date, so the whole end day falls inside the
-        ' range.
+        ' The upper bound is midnight after the end date, itself left out, so the whole end day
+        ' and no more falls inside the range.
         Dim oActivity = From allActivityRecords As DataRow In frmMain.myActivityLogTable.Rows
                        Where allActivityRecords("activityDateTime") >= DbiDropDateFrom.Date _
-                             And allActivityRecords("activityDateTime") <= DbiDropDateTo.Date.AddDays(1)
+                             And allActivityRecords("activityDateTime") < DbiDropDateTo.Date.AddDays(1)
                        Select allActivityRecords Order By allActivityRecords("activityDateTime") Ascending
 
 
@@ -131,6 +131,7 @@ Public Class frmActivityLog
     Private Sub PurgeRecordsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PurgeRecordsToolStripMenuItem.Click
         Dim myPurge As New frmPurgeActivityLog
         myPurge.ShowDialog()
+        myPurge.Dispose()
     End Sub
 
     Private Sub DbiDropDateTo_Click(sender As Object, e As EventArgs) Handles DbiDropDateTo.Click

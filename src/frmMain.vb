@@ -345,7 +345,7 @@ Public Class frmMain
 
                 If myPage.PageText IsNot Nothing Then 'only use pages having text
                     myPageText = clean4XML(myPage.PageText)
-                    myPageText = clean4XML2(myPage.PageText)
+                    myPageText = clean4XML2(myPageText)
 
                     myPageNumber = myPage.PageNumber
 
@@ -477,6 +477,8 @@ Public Class frmMain
                         ' carries on with the next page. All errors are shown together after the
                         ' loop.
                         errorString = errorString & "Page: " & myPageNumber.ToString & " Error Reported: " & ex.Message & vbCrLf & vbCrLf
+                        ' Phrases counted before the failure do not carry into the next page.
+                        myKeyPhraseCount = 0
 
                     End Try
 
@@ -602,13 +604,14 @@ Public Class frmMain
 
     ''' <summary>
     ''' Removes, rather than replaces, every character outside the listed ranges (tab, LF, CR and
-    ''' the printable ranges), so the returned text can be shorter than the input. Callers only pass
+    ''' the printable ranges, characters above the basic plane as surrogate pairs) and every
+    ''' unpaired surrogate, so the returned text can be shorter than the input. Callers only pass
     ''' text that is not Nothing.
     ''' </summary>
     Public Function clean4XML2(ByVal string2Clean As String)
 
         'Xml character range
-        Dim pattern As String = "[^\x09\x0A\x0D\x20-\uD7FF\uE000-\uFFFD\u10000-u10FFFF]"
+        Dim pattern As String = "[^\x09\x0A\x0D\x20-\uD7FF\uE000-\uFFFD\uD800-\uDFFF]|[\uD800-\uDBFF](?![\uDC00-\uDFFF])|(?<![\uD800-\uDBFF])[\uDC00-\uDFFF]"
 
         'Remove invalid Xml characters
         Return Regex.Replace(string2Clean, pattern, "")
@@ -846,9 +849,9 @@ Public Class frmMain
 
         If MessageBox.Show("Do you wish to continue with Merging of Concordance Table with document?", "Confirm Merge Action", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
-            ' The concordance file sits next to the document, named from the path up to ".doc".
-            ' For example, "C:\Docs\Book.docx" gives "C:\Docs\BookCnCdnc.docx".
-            Dim myFileName = Me.myDocumentURI.LocalPath.Substring(0, Me.myDocumentURI.LocalPath.IndexOf(".doc")) & "CnCdnc.docx"
+            ' The concordance file sits next to the document, named from the document's name
+            ' without its extension. For example, "C:\Docs\Book.docx" gives "C:\Docs\BookCnCdnc.docx".
+            Dim myFileName = Path.Combine(Path.GetDirectoryName(Me.myDocumentURI.LocalPath), myDocumentNameWOXtension & "CnCdnc.docx")
 
             Me.Cursor = Cursors.WaitCursor
             Me.LabelMergeStatus.Text = "Creating Concordance File ..."
@@ -866,48 +869,57 @@ Public Class frmMain
                 Dim docRnge As Microsoft.Office.Interop.Word.Range
                 Dim wdCollapseDirection1 As Object
 
-                Dim documents As Microsoft.Office.Interop.Word.Documents = word.Documents
+                Try
+                    Dim documents As Microsoft.Office.Interop.Word.Documents = word.Documents
 
-                Dim objectFileName As Object = Me.myDocumentURI.LocalPath
-                Dim objectMissing As Object = System.Reflection.Missing.Value
-                ' Documents.Add takes the selected file as its template. The marked-up result is a
-                ' new document, and nothing here saves it over the selected file.
-                docMerge = documents.Add(objectFileName, objectMissing, objectMissing, objectMissing)
+                    Dim objectFileName As Object = Me.myDocumentURI.LocalPath
+                    Dim objectMissing As Object = System.Reflection.Missing.Value
+                    ' Documents.Add takes the selected file as its template. The marked-up result is a
+                    ' new document, and nothing here saves it over the selected file.
+                    docMerge = documents.Add(objectFileName, objectMissing, objectMissing, objectMissing)
 
-                ' AutoMarkEntries reads a two-column table: text to find in the first column and
-                ' the index entry in the second. writeConcordanceFile builds exactly that layout.
-                docMerge.Indexes.AutoMarkEntries(myFileName)
+                    ' AutoMarkEntries reads a two-column table: text to find in the first column and
+                    ' the index entry in the second. writeConcordanceFile builds exactly that layout.
+                    docMerge.Indexes.AutoMarkEntries(myFileName)
 
-                Me.LabelMergeStatus.Text = "Adding index to the end of the document ..."
-                Me.Refresh()
+                    Me.LabelMergeStatus.Text = "Adding index to the end of the document ..."
+                    Me.Refresh()
 
-                docRnge = docMerge.Content
-                wdCollapseDirection1 = Microsoft.Office.Interop.Word.WdCollapseDirection.wdCollapseEnd
-                docRnge.Collapse(wdCollapseDirection1)
-                docRnge.Select()
+                    docRnge = docMerge.Content
+                    wdCollapseDirection1 = Microsoft.Office.Interop.Word.WdCollapseDirection.wdCollapseEnd
+                    docRnge.Collapse(wdCollapseDirection1)
+                    docRnge.Select()
 
-                ' The page break makes the index start on its own page after the existing content.
-                docRnge.InsertBreak(Microsoft.Office.Interop.Word.WdBreakType.wdPageBreak)
+                    ' The page break makes the index start on its own page after the existing content.
+                    docRnge.InsertBreak(Microsoft.Office.Interop.Word.WdBreakType.wdPageBreak)
 
-                ' Content is fetched and collapsed again because the inserted break moved the end
-                ' of the document. The index then goes after the break.
-                docRnge = docMerge.Content
-                docRnge.Collapse(wdCollapseDirection1)
+                    ' Content is fetched and collapsed again because the inserted break moved the end
+                    ' of the document. The index then goes after the break.
+                    docRnge = docMerge.Content
+                    docRnge.Collapse(wdCollapseDirection1)
 
-                ' The third argument, True, right-aligns the page numbers in the index.
-                docIndex = docMerge.Indexes.Add(docRnge, objectMissing, True, objectMissing, objectMissing, objectMissing, objectMissing, objectMissing)
-                docIndex.Update()
+                    ' The third argument, True, right-aligns the page numbers in the index.
+                    docIndex = docMerge.Indexes.Add(docRnge, objectMissing, True, objectMissing, objectMissing, objectMissing, objectMissing, objectMissing)
+                    docIndex.Update()
 
-                Me.LabelMergeStatus.Text = "Complete!"
-                Me.Refresh()
+                    Me.LabelMergeStatus.Text = "Complete!"
+                    Me.Refresh()
 
-                ' Word is shown only once marking and the index are finished. The instance is left
-                ' open for the user to review and save.
-                word.Visible = True
-                Me.ButtonSelectDocument.Enabled = True
-                Me.NumericUpDownKeyPhraseDensity.Enabled = False
-                Me.ButtonProcessPages.Enabled = False
-                Me.ButtonMerge.Enabled = False
+                    ' Word is shown only once marking and the index are finished. The instance is left
+                    ' open for the user to review and save.
+                    word.Visible = True
+                    Me.ButtonSelectDocument.Enabled = True
+                    Me.NumericUpDownKeyPhraseDensity.Enabled = False
+                    Me.ButtonProcessPages.Enabled = False
+                    Me.ButtonMerge.Enabled = False
+
+                Catch ex As Exception
+
+                    ' Word is quit without saving, and the merge stays available to try again.
+                    word.Quit(Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
+                    MessageBox.Show("Error Encountered: " & ex.Message, "Document Index Generator Error", MessageBoxButtons.OK)
+
+                End Try
 
             Else
 

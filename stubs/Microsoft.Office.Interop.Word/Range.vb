@@ -35,7 +35,7 @@ Namespace Microsoft.Office.Interop.Word
         ''' wdActiveEndPageNumber: the page of End, the number of page starts at or before it. A
         ''' range that ends where a next-page section break starts a page gives that next page.
         ''' </summary>
-        Default Public ReadOnly Property Information([Type] As WdInformation) As Object
+        Public ReadOnly Property Information([Type] As WdInformation) As Object
             Get
                 If [Type] <> WdInformation.wdActiveEndPageNumber Then Throw New NotSupportedException("The Word stand-in knows only wdActiveEndPageNumber")
                 Return _document.PageOf(_end)

@@ -6,7 +6,7 @@ Public Class CleanTextTests
     <Fact>
     Public Sub ApplicationSupportClean4XMLDropsControlCharactersButSYNAndSpellsOutBrackets()
         Assert.Equal("ab*cless thandgreater than", TDocxG.ApplicationSupport.clean4XML("a" & vbCrLf & "b" & ChrW(22) & "c<d>" & ChrW(7) & ChrW(31)))
-        Assert.Throws(Of NullReferenceException)(Function() TDocxG.ApplicationSupport.clean4XML(Nothing))
+        Assert.Throws(Of ArgumentNullException)(Function() TDocxG.ApplicationSupport.clean4XML(Nothing))
     End Sub
 
     <Fact>

@@ -19,11 +19,11 @@ Public Class GenerateTests
     ''' Selects the document and clicks "3. Click to Generate Concordance Table", answering the
     ''' closing message.
     ''' </summary>
-    Private Function Generate(subscription As String) As TDocxG.frmMain
+    Private Function Generate(subscription As String, Optional documentPath As String = Nothing) As TDocxG.frmMain
         Dim main = OpenMain()
         TDocxG.My.MySettings.Default.aldaVikSubscriptionID = subscription
         main.myActivityLogTable.Clear()
-        SelectDocument(main, document)
+        SelectDocument(main, If(documentPath, document))
         main.NumericUpDownKeyPhraseDensity.Value = 5
         AnswerMessageBox("OK")
         main.ButtonProcessPages.PerformClick()
@@ -34,10 +34,10 @@ Public Class GenerateTests
     Public Sub WDPagerPagesEachSectionUpToTheLastOnePageSection()
         Dim threePages = MakeDocument("Alpha one.", "|page|", "Alpha two.", "|section|", "Beta three.")
         Dim pager As New TDocxG.WDPager(New Uri(threePages))
-        Dim loaded = False
-        AddHandler pager.LoadDocumentComplete, Sub(sender, e) loaded = True
+        Dim loaded = 0
+        AddHandler pager.LoadDocumentComplete, Sub(sender, e) loaded += 1
         pager.LoadDocument()
-        Do Until loaded
+        Do Until loaded > 0
             Threading.Thread.Sleep(50)
         Loop
 
@@ -46,6 +46,9 @@ Public Class GenerateTests
             Assert.Equal({1, 2, 3}, pages.Select(Function(p) p.PageNumber))
             Assert.Equal({"Alpha one.", "Alpha two.", "Beta three."}, pages.Select(Function(p) p.PageText.Trim(ChrW(12), ChrW(13))))
         End Using
+        ' The load is signalled once, not every second after it.
+        Threading.Thread.Sleep(1500)
+        Assert.Equal(1, loaded)
     End Sub
 
     <Fact>
@@ -97,9 +100,12 @@ Public Class GenerateTests
 
     <Fact>
     Public Sub TheMergeWritesTheConcordanceFileAndWordAddsAnIndexWithPagesAtTheEnd()
+        ' An upper-case extension names the concordance file as a lower-case one does.
+        Dim upperCase = Path.ChangeExtension(document, ".DOCX")
+        File.Move(document, upperCase)
         Dim main As TDocxG.frmMain
         Using New AldaVikServer
-            main = Generate(PaidSubscription)
+            main = Generate(PaidSubscription, upperCase)
         End Using
         ' The user's own row goes last, so list order differs from alphabetical order.
         main.DbiListConcordance.Items.Add("model;a model")
