@@ -21,7 +21,6 @@ Imports Color = System.Drawing.Color
 Imports Font = System.Drawing.Font
 
 Public Class frmMain
-    Private test As Microsoft.Office.Interop.Word.Application
     Private myDocument As Microsoft.Office.Interop.Word.Document
     Public myDocumentName As String
     Public myDocumentNameWOXtension As String
@@ -55,7 +54,7 @@ Public Class frmMain
 
 #Region "Form Controls"
     ''' <summary>
-    ''' Supplies the menu colours used by the renderer set in Form1_Load.
+    ''' Supplies the menu colours used by the renderer set in frmMain_Load.
     ''' </summary>
     Public Class NewColorTable
         Inherits ProfessionalColorTable
@@ -115,7 +114,7 @@ Public Class frmMain
 
     End Class
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         MenuStrip1.Renderer = New ToolStripProfessionalRenderer(New NewColorTable())
 
@@ -268,7 +267,7 @@ Public Class frmMain
             Do While (Not _documentLoaded And Not myDocumentPagerErrorEncountered)
             Loop
 
-            Dim paging As New List(Of WDPager.documentPage)
+            Dim paging As List(Of WDPager.documentPage)
 
             LabelStatus.Text = "Paging Document ..."
             Me.Refresh()
@@ -501,8 +500,7 @@ Public Class frmMain
             myAldaVikService = Nothing
         End If
 
-        Dim myIndex As New Index
-        myIndexObject = myIndex
+        myIndexObject = New Index
         myIndexObject.DocumentName = myDocumentName
         ' Strips the file name and its separator from the path. For example, "C:\Docs\Book.docx"
         ' with name "Book.docx" gives "C:\Docs".
@@ -744,7 +742,6 @@ Public Class frmMain
     Private Sub SetUpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetUpToolStripMenuItem.Click
 
         'load system dialogue form
-        Dim mySystem As New frmSystem
         My.Forms.frmSystem.ShowDialog()
 
     End Sub
@@ -867,7 +864,7 @@ Public Class frmMain
                 Dim docIndex As Microsoft.Office.Interop.Word.Index
 
                 Dim docRnge As Microsoft.Office.Interop.Word.Range
-                Dim wdCollapseDirection1 As Object
+                Dim collapseDirection As Object
 
                 Try
                     Dim documents As Microsoft.Office.Interop.Word.Documents = word.Documents
@@ -886,8 +883,8 @@ Public Class frmMain
                     Me.Refresh()
 
                     docRnge = docMerge.Content
-                    wdCollapseDirection1 = Microsoft.Office.Interop.Word.WdCollapseDirection.wdCollapseEnd
-                    docRnge.Collapse(wdCollapseDirection1)
+                    collapseDirection = Microsoft.Office.Interop.Word.WdCollapseDirection.wdCollapseEnd
+                    docRnge.Collapse(collapseDirection)
                     docRnge.Select()
 
                     ' The page break makes the index start on its own page after the existing content.
@@ -896,7 +893,7 @@ Public Class frmMain
                     ' Content is fetched and collapsed again because the inserted break moved the end
                     ' of the document. The index then goes after the break.
                     docRnge = docMerge.Content
-                    docRnge.Collapse(wdCollapseDirection1)
+                    docRnge.Collapse(collapseDirection)
 
                     ' The third argument, True, right-aligns the page numbers in the index.
                     docIndex = docMerge.Indexes.Add(docRnge, objectMissing, True, objectMissing, objectMissing, objectMissing, objectMissing, objectMissing)
@@ -938,9 +935,8 @@ Public Class frmMain
         Dim success As Boolean = False
 
         Try
-            Dim filepath As String = myFileName
             Dim wordprocessingDocument As WordprocessingDocument =
-                WordprocessingDocument.Create(filepath, WordprocessingDocumentType.Document)
+                WordprocessingDocument.Create(myFileName, WordprocessingDocumentType.Document)
 
             ' Add a new main document part. 
             wordprocessingDocument.AddMainDocumentPart()
@@ -972,8 +968,6 @@ Public Class frmMain
             concordanceTable.AppendChild(Of TableGrid)(tg)
 
             ' iterate through concorance dbiList and using each node build concordance table.
-            Dim totalRows As Integer = Me.DbiListConcordance.Items.Count
-            Dim rowCounter As Integer = 0
             Dim myItem As dbiNodeItem
             ' Rows are written in the list's current order, which the Find boxes may have
             ' re-sorted. Empty cells become empty text runs.
@@ -994,7 +988,6 @@ Public Class frmMain
                 ' Append the row to the table.
                 concordanceTable.AppendChild(Of TableRow)(tr)
 
-                rowCounter += 1
             Next myItem
 
             body.AppendChild(Of Table)(concordanceTable)
@@ -1017,7 +1010,7 @@ Public Class frmMain
 
 #Region "Tab Control Content Event Handlers"
 
-    Private Sub TabControlOutput2_TabChange(sender As Object, e As Dbi.WinControl.Tabs.TabChangeEventArgs) Handles TabControlOutput.TabChange
+    Private Sub TabControlOutput_TabChange(sender As Object, e As Dbi.WinControl.Tabs.TabChangeEventArgs) Handles TabControlOutput.TabChange
 
 
     End Sub
