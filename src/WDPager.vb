@@ -20,8 +20,7 @@ Public Class WDPager
 
 #Region "Timer"
     Private Sub timerComplete(sender As Object, e As System.EventArgs) Handles _loadDocumentTimer.Elapsed
-        Dim be As New EventArgs()
-        OnLoadDocumentComplete(be)
+        OnLoadDocumentComplete(New EventArgs())
     End Sub
 #End Region
 
@@ -91,54 +90,48 @@ Public Class WDPager
     ''' which is not cleared here.
     ''' </summary>
     Public Function ProcessPages(lbl2Update As Label) As List(Of documentPage)
-        Dim _myWSection As Microsoft.Office.Interop.Word.Section
-        Dim _lastPage As Integer = 0
-        Dim _startPage = 1
-        Dim _startCharPos As Integer
-        Dim _stopCharPos As Integer
-        Dim _numSections As Integer
-        Dim _numPages As Integer
-        Dim pageText As String = ""
-        Dim startCharPos As Integer = 0
-        Dim stopCharPos As Integer = 0
+        Dim mySection As Microsoft.Office.Interop.Word.Section
+        Dim firstPage = 1
+        Dim startCharPos As Integer
+        Dim stopCharPos As Integer
+        Dim numSections As Integer
+        Dim numPages As Integer
 
-        _numSections = _myWordDocument.Sections.Count
-        _startPage = 1
-        Dim curPage As Integer = _startPage
+        numSections = _myWordDocument.Sections.Count
+        Dim curPage As Integer = firstPage
         Try
             _myWordDocument.Repaginate()
             ' Repaginating first keeps the page count in step with the current layout.
-            _numPages = _myWordDocument.BuiltInDocumentProperties("Number of Pages").value
+            numPages = _myWordDocument.BuiltInDocumentProperties("Number of Pages").value
 
-            For Each _myWSection In _myWordDocument.Sections
+            For Each mySection In _myWordDocument.Sections
                 Dim startPage = curPage
                 ' Every section but the last is taken to end one page before the page its range
                 ' reports. For example, a first section reporting page 4 yields pages 1 to 3, and
                 ' the next section starts at page 4.
-                Dim endPage = _myWSection.Range.Information(Microsoft.Office.Interop.Word.WdInformation.wdActiveEndPageNumber) - 1
-                If _myWSection.Index = _numSections Then endPage += 1
-                Dim numPages = endPage - startPage + 1
+                Dim endPage = mySection.Range.Information(Microsoft.Office.Interop.Word.WdInformation.wdActiveEndPageNumber) - 1
+                If mySection.Index = numSections Then endPage += 1
                 Dim start = startPage
-                _startCharPos = _myWSection.Range.Start
+                startCharPos = mySection.Range.Start
                 While start <= endPage
                     Dim dp As New documentPage
                     dp.PageNumber = curPage
                     ' Refresh repaints the label at once, because this loop holds the calling
                     ' thread. The label must belong to that thread.
-                    lbl2Update.Text = "Paging Document ... Section:" & _myWSection.Index.ToString & " Page:" & curPage.ToString
+                    lbl2Update.Text = "Paging Document ... Section:" & mySection.Index.ToString & " Page:" & curPage.ToString
                     lbl2Update.Refresh()
                     ' The last page of a section ends at the section's end. Earlier pages end
                     ' where the next page begins.
                     If start = endPage Then
-                        _stopCharPos = _myWSection.Range.End
+                        stopCharPos = mySection.Range.End
                     Else
-                        _stopCharPos = _myWSection.Range.GoTo(What:=Microsoft.Office.Interop.Word.WdGoToItem.wdGoToPage, _
+                        stopCharPos = mySection.Range.GoTo(What:=Microsoft.Office.Interop.Word.WdGoToItem.wdGoToPage, _
                               Which:=Microsoft.Office.Interop.Word.WdGoToDirection.wdGoToFirst, _
                               Count:=start + 1).Start
                     End If
 
-                    Dim rng2Update As Microsoft.Office.Interop.Word.Range = _myWSection.Range
-                    rng2Update.SetRange(_startCharPos, _stopCharPos)
+                    Dim rng2Update As Microsoft.Office.Interop.Word.Range = mySection.Range
+                    rng2Update.SetRange(startCharPos, stopCharPos)
                     dp.PageText = rng2Update.Text
 
                     start += 1
@@ -147,14 +140,14 @@ Public Class WDPager
                     _pages.Add(dp)
 
                     If start <= endPage Then
-                        _startCharPos = _myWSection.Range.GoTo(What:=Microsoft.Office.Interop.Word.WdGoToItem.wdGoToPage, _
+                        startCharPos = mySection.Range.GoTo(What:=Microsoft.Office.Interop.Word.WdGoToItem.wdGoToPage, _
                                  Which:=Microsoft.Office.Interop.Word.WdGoToDirection.wdGoToFirst, _
                                  Count:=start).Start
                     End If
 
                 End While
                 ' Paging stops once the running page number passes Word's reported page count.
-                If curPage > _numPages Then Exit For
+                If curPage > numPages Then Exit For
             Next
             Dim pce As New ProcessCompleteEventArgs
             ' This counts the collected pages, which can differ from Word's own page count.
