@@ -21,7 +21,7 @@ Public Module ApplicationSupport
         Dim ACK As String = Char.ConvertFromUtf32(6)
         Dim BEL As String = Char.ConvertFromUtf32(7)
         Dim BS As String = Char.ConvertFromUtf32(8)
-        Dim HT_h As String = Char.ConvertFromUtf32(9)
+        Dim HT As String = Char.ConvertFromUtf32(9)
         Dim LF As String = Char.ConvertFromUtf32(10)
         Dim VT As String = Char.ConvertFromUtf32(11)
         Dim FF As String = Char.ConvertFromUtf32(12)
@@ -58,7 +58,7 @@ Public Module ApplicationSupport
         If string2Clean.Contains(BS) Then string2Clean = string2Clean.Replace(BS, "")
         ' Tab, line feed and carriage return are removed rather than turned into spaces, so words
         ' on either side join up. For example, "a" & vbCrLf & "b" becomes "ab".
-        If string2Clean.Contains(HT_h) Then string2Clean = string2Clean.Replace(HT_h, "")
+        If string2Clean.Contains(HT) Then string2Clean = string2Clean.Replace(HT, "")
         If string2Clean.Contains(LF) Then string2Clean = string2Clean.Replace(LF, "")
         If string2Clean.Contains(VT) Then string2Clean = string2Clean.Replace(VT, "")
         If string2Clean.Contains(FF) Then string2Clean = string2Clean.Replace(FF, "")
